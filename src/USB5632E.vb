@@ -274,6 +274,52 @@ Module USB5632E
 
     Public Const ERROR_RATE_OVER_RANGE As Integer = &HE0000003
 
+    ''' <summary>
+    ''' Pin functions for USB5632E_PORT_CH_PARAM.nFunction. NA, AISENSE and AOSENSE have no
+    ''' constant above, so they take the codes after USB5632E_PORT_FUN_PFIOUT.
+    ''' </summary>
+    Enum USB5632E_PORT_FUNCTION
+        USB5632E_FUNCTION_DIO = USB5632E_PORT_FUN_DIO
+        USB5632E_FUNCTION_NA = USB5632E_PORT_FUN_PFIOUT + 1
+        USB5632E_FUNCTION_AISENSE = USB5632E_PORT_FUN_PFIOUT + 2
+        USB5632E_FUNCTION_AOSENSE = USB5632E_PORT_FUN_PFIOUT + 3
+    End Enum
+
+    Enum USB5632E_DIO_DIR
+        USB5632E_DIO_INPUT = USB5632E_PORT_DIR_DI
+    End Enum
+
+    Enum USB5632E_DIO_VAL
+        USB5632E_DIO_VAL_LOW = 0
+    End Enum
+
+    Enum USB5632E_ANALOG_RANGE
+        USB5632E_AO_10_V = USB5632E_AO_SAMPRANGE_N10_P10V
+    End Enum
+
+    Enum USB5632E_SAMPLE_TYPE
+        USB5632E_AO_CONTINUE_FINITW = USB5632E_AO_SAMPMODE_CONTINUOUS
+    End Enum
+
+    Enum USB5632E_AO_DERIVED_CLOCK_SOURCE
+        USB5632E_AO_MASTER_TIMEBASE = USB5632E_AIO_CLKSRC_LOCAL
+    End Enum
+
+    Enum USB5632E_AO_CLOCK_ENABLE_OPTION
+        USB5632E_AO_CLOCK_DISABLE = USB5632E_AIO_CLKOUT_DISABLE
+    End Enum
+
+    Enum USB5632E_TRIGGER_DIR
+        USB5632E_TRIGGER_INPUT = 0
+    End Enum
+
+    ''' <summary>
+    ''' The trigger lines take 0 to 15 (USB5632E_AIO_DTRIG_PFI00 to PFI15), so no line is 16.
+    ''' </summary>
+    Enum USB5632E_DTRIG_CHANNEL
+        USB5632E_DTRIG_NONE = 16
+    End Enum
+
 #End Region
 
 #Region "Common Structure Definitions"
