@@ -1,5 +1,3 @@
-Imports Sys.USB5632E
-Imports Xunit
 
 Public Class CreateWaveTests
 
