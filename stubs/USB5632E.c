@@ -91,7 +91,6 @@ typedef struct {
 
 typedef struct device {
     struct device *next;
-    char ip[16];
     USB5632E_PORT_PARAM port;
     ao_task *ao;
     uint32_t nInitTaskCnt, nReleaseTaskCnt, nStartTaskCnt, nStopTaskCnt;
@@ -111,6 +110,20 @@ static ao_task *task_of(HANDLE h)
 {
     device *d = find(h);
     return d ? d->ao : NULL;
+}
+
+/* Room left in the output buffer, in samples per channel. */
+static uint32_t free_room(const ao_task *t)
+{
+    return AO_BUF_SAMPS_PER_CHAN - (uint32_t)(t->written - t->out);
+}
+
+static uint32_t enabled_channels(const USB5632E_AO_PARAM *p)
+{
+    uint32_t n = 0;
+    for (int ch = 0; ch < AO_MAX_CHANNELS; ch++)
+        n += p->CHParam[ch].bChannelEn ? 1 : 0;
+    return n;
 }
 
 static double now(void)
@@ -167,10 +180,8 @@ static void log_line(const char *fmt, ...)
    it. Returns the count of illegal values. */
 static int check_ao_param(USB5632E_AO_PARAM *p, int fix)
 {
-    int bad = 0, enabled = 0;
-    for (int ch = 0; ch < AO_MAX_CHANNELS; ch++)
-        enabled += p->CHParam[ch].bChannelEn ? 1 : 0;
-    if (!enabled) {
+    int bad = 0;
+    if (!enabled_channels(p)) {
         bad++;
         if (fix) {
             log_line("AO_VerifyParam: no channel is enabled, CHParam(0) enabled");
@@ -222,7 +233,6 @@ HANDLE USB5632E_DEV_CreateA(const char *strIPAddr, int nSendTimeout, int nRecvTi
     device *d = calloc(1, sizeof *d);
     if (!d)
         return INVALID_HANDLE_VALUE;
-    snprintf(d->ip, sizeof d->ip, "%s", strIPAddr);
     d->next = devices;
     devices = d;
     return d;
@@ -287,8 +297,7 @@ BOOL USB5632E_AO_InitTask(HANDLE hDevice, USB5632E_AO_PARAM *pAOParam, HANDLE *p
     if (!t)
         return FALSE;
     t->param = p;
-    for (int ch = 0; ch < AO_MAX_CHANNELS; ch++)
-        t->nChannels += p.CHParam[ch].bChannelEn ? 1 : 0;
+    t->nChannels = enabled_channels(&p);
     t->buf = calloc((size_t)AO_BUF_SAMPS_PER_CHAN * t->nChannels, sizeof *t->buf);
     if (!t->buf) {
         free(t);
@@ -311,7 +320,7 @@ BOOL USB5632E_AO_WriteBinary(HANDLE hDevice, const uint16_t *nBinArray, uint32_t
     uint32_t done = 0, room;
     for (;;) {
         advance(t);
-        room = AO_BUF_SAMPS_PER_CHAN - (uint32_t)(t->written - t->out);
+        room = free_room(t);
         uint32_t n = nWriteSampsPerChan - done < room ? nWriteSampsPerChan - done : room;
         for (uint32_t i = 0; i < n; i++) {
             uint32_t slot = (uint32_t)((t->written + i) % AO_BUF_SAMPS_PER_CHAN);
@@ -368,7 +377,7 @@ BOOL USB5632E_AO_GetStatus(HANDLE hDevice, USB5632E_AO_STATUS *pAOStatus)
     memset(pAOStatus, 0, sizeof *pAOStatus);
     pAOStatus->bTriggered = t->triggered;
     pAOStatus->nTaskState = t->started;
-    pAOStatus->nAvailSampsPerChan = AO_BUF_SAMPS_PER_CHAN - (uint32_t)(t->written - t->out);
+    pAOStatus->nAvailSampsPerChan = free_room(t);
     pAOStatus->nBufSampsPerChan = AO_BUF_SAMPS_PER_CHAN;
     pAOStatus->nSampsPerChanAcquired = t->out;
     pAOStatus->nSoftUnderflowCnt = t->nSoftUnderflowCnt;
