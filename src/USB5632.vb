@@ -664,19 +664,18 @@ Module USB5632
     End Function
 
     ''' <summary>
-    ''' pGainInfo is passed by value, so the whole record, including its 16-element description, is
-    ''' copied for the call. pRangeInfo is passed by address.
+    ''' pRangeInfo and pGainInfo are both passed by address.
     ''' </summary>
     <DllImport("USB5632.dll", EntryPoint:="USB5632_AI_ScaleBinToVolt", _
    CharSet:=CharSet.Ansi, SetLastError:=True, _
    ExactSpelling:=True)> _
-    Public Function USB5632_AI_ScaleBinToVolt(ByRef pRangeInfo As USB5632_AI_VOLT_RANGE_INFO, ByVal pGainInfo As USB5632_AI_VOLT_GAIN_INFO, ByVal fVoltArray As Double(), ByRef nBinArray As UShort, ByVal nScaleSamps As UInteger, ByRef pSampsScaled As UInteger) As Boolean
+    Public Function USB5632_AI_ScaleBinToVolt(ByRef pRangeInfo As USB5632_AI_VOLT_RANGE_INFO, ByRef pGainInfo As USB5632_AI_VOLT_GAIN_INFO, ByVal fVoltArray As Double(), ByRef nBinArray As UShort, ByVal nScaleSamps As UInteger, ByRef pSampsScaled As UInteger) As Boolean
     End Function
 
     <DllImport("USB5632.dll", EntryPoint:="USB5632_AI_ScaleVoltToBin", _
    CharSet:=CharSet.Ansi, SetLastError:=True, _
    ExactSpelling:=True)> _
-    Public Function USB5632_AI_ScaleVoltToBin(ByRef pRangeInfo As USB5632_AI_VOLT_RANGE_INFO, ByVal pGainInfo As USB5632_AI_VOLT_GAIN_INFO, ByVal nBinArray As UInt16(), ByVal fVoltArray As Double(), ByVal nScaleSamps As UInteger, ByRef pSampsScaled As UInteger) As Boolean
+    Public Function USB5632_AI_ScaleVoltToBin(ByRef pRangeInfo As USB5632_AI_VOLT_RANGE_INFO, ByRef pGainInfo As USB5632_AI_VOLT_GAIN_INFO, ByVal nBinArray As UInt16(), ByVal fVoltArray As Double(), ByVal nScaleSamps As UInteger, ByRef pSampsScaled As UInteger) As Boolean
     End Function
 
     <DllImport("USB5632.dll", EntryPoint:="USB5632_AI_VerifyParam", _

@@ -930,12 +930,12 @@ Module USB5632E
     Public Declare Function USB5632E_AI_GetRateInfo Lib "USB5632E.dll" (ByVal hDevice As IntPtr, ByRef pRateInfo As USB5632E_AI_SAMP_RATE_INFO) As Boolean
 
     ''' <summary>
-    ''' pGainInfo is passed ByVal, so the structure is copied in and nothing the native side writes
-    ''' to it comes back. Its strDesc array must still be allocated to 16 bytes.
+    ''' pGainInfo is passed by address, like pRangeInfo. Its strDesc array must be allocated to 16
+    ''' bytes.
     ''' </summary>
-    Public Declare Function USB5632E_AI_ScaleBinToVolt Lib "USB5632E.dll" (ByRef pRangeInfo As USB5632E_AI_VOLT_RANGE_INFO, ByVal pGainInfo As USB5632E_AI_VOLT_GAIN_INFO, ByVal fVoltArray() As Double, ByRef nBinArray As UShort, ByVal nScaleSamps As UInteger, ByRef pSampsScaled As UInteger) As Boolean
+    Public Declare Function USB5632E_AI_ScaleBinToVolt Lib "USB5632E.dll" (ByRef pRangeInfo As USB5632E_AI_VOLT_RANGE_INFO, ByRef pGainInfo As USB5632E_AI_VOLT_GAIN_INFO, ByVal fVoltArray() As Double, ByRef nBinArray As UShort, ByVal nScaleSamps As UInteger, ByRef pSampsScaled As UInteger) As Boolean
 
-    Public Declare Function USB5632E_AI_ScaleVoltToBin Lib "USB5632E.dll" (ByRef pRangeInfo As USB5632E_AI_VOLT_RANGE_INFO, ByVal pGainInfo As USB5632E_AI_VOLT_GAIN_INFO, ByVal nBinArray() As UShort, ByVal fVoltArray() As Double, ByVal nScaleSamps As UInteger, ByRef pSampsScaled As UInteger) As Boolean
+    Public Declare Function USB5632E_AI_ScaleVoltToBin Lib "USB5632E.dll" (ByRef pRangeInfo As USB5632E_AI_VOLT_RANGE_INFO, ByRef pGainInfo As USB5632E_AI_VOLT_GAIN_INFO, ByVal nBinArray() As UShort, ByVal fVoltArray() As Double, ByVal nScaleSamps As UInteger, ByRef pSampsScaled As UInteger) As Boolean
 
     Public Declare Function USB5632E_AI_VerifyParam Lib "USB5632E.dll" (ByVal hDevice As IntPtr, ByRef pAIParam As USB5632E_AI_PARAM) As Boolean
 
