@@ -223,7 +223,7 @@ Module USB5632ERSV
     '//*          If the function fails, the return value is NULL.
     '//* @note    创建或打开文件
     '//****************************************************************************/
-    Public Declare Function USB5632E_FILE_Create Lib "USB5632E.dll" (ByRef strFileName As String, ByVal nOptMode As Integer) As IntPtr
+    Public Declare Function USB5632E_FILE_Create Lib "USB5632E.dll" (ByVal strFileName As String, ByVal nOptMode As Integer) As IntPtr
 
     '/****************************************************************************
     '//* @brief   Read data from the file at the file pointer position.
@@ -233,7 +233,7 @@ Module USB5632ERSV
     '//* @return  Number of bytes successfully read.
     '//* @note    读取文件(文件和设备间).
     '//****************************************************************************/
-    Public Declare Function USB5632E_FILE_Read Lib "USB5632E.dll" (ByVal hFile As IntPtr, ByRef pDataBuffer As IntPtr, _
+    Public Declare Function USB5632E_FILE_Read Lib "USB5632E.dll" (ByVal hFile As IntPtr, ByVal pDataBuffer As IntPtr, _
                                            ByVal nSizeBytes As UInteger) As UInteger
 
     '/****************************************************************************
@@ -244,7 +244,7 @@ Module USB5632ERSV
     '//* @return  Number of bytes successfully written.
     '//* @note    写文件(文件和设备间).
     '//****************************************************************************/
-    Public Declare Function USB5632E_FILE_Write Lib "USB5632E.dll" (ByVal hFile As IntPtr, ByRef pDataBuffer As IntPtr, _
+    Public Declare Function USB5632E_FILE_Write Lib "USB5632E.dll" (ByVal hFile As IntPtr, ByVal pDataBuffer As IntPtr, _
                                             ByVal nSizeBytes As UInteger) As UInteger
 
     '/****************************************************************************
@@ -273,7 +273,7 @@ Module USB5632ERSV
     '//* @return  Size of the free space.
     '//* @note    获取磁盘剩余空间.
     '//****************************************************************************/
-    Public Declare Function USB5632E_FILE_GetDiskFreeBytes Lib "USB5632E.dll" (ByRef strDiskName As String) As ULong
+    Public Declare Function USB5632E_FILE_GetDiskFreeBytes Lib "USB5632E.dll" (ByVal strDiskName As String) As ULong
 
     '/****************************************************************************
     '//* @brief   Release the specified file object.

@@ -60,16 +60,16 @@ Module USB5632RSV
     ''' The IntPtr returned here is the handle the other USB5632_FILE calls take, ending with
     ''' USB5632_FILE_Release.
     ''' </summary>
-    Declare Function USB5632_FILE_Create Lib "USB5632.dll" (<MarshalAs(UnmanagedType.AnsiBStr)> ByRef strFileName As String, ByVal nOptMode As Integer) As IntPtr
-    Declare Function USB5632_FILE_Read Lib "USB5632.dll" (ByVal hFile As IntPtr, ByRef pDataBuffer As IntPtr, ByVal nSizeBytes As UInt32) As UInt32
-    Declare Function USB5632_FILE_Write Lib "USB5632.dll" (ByVal hFile As IntPtr, ByRef pDataBuffer As IntPtr, ByVal nSizeBytes As UInt32) As UInt32
+    Declare Function USB5632_FILE_Create Lib "USB5632.dll" (ByVal strFileName As String, ByVal nOptMode As Integer) As IntPtr
+    Declare Function USB5632_FILE_Read Lib "USB5632.dll" (ByVal hFile As IntPtr, ByVal pDataBuffer As IntPtr, ByVal nSizeBytes As UInt32) As UInt32
+    Declare Function USB5632_FILE_Write Lib "USB5632.dll" (ByVal hFile As IntPtr, ByVal pDataBuffer As IntPtr, ByVal nSizeBytes As UInt32) As UInt32
     Declare Function USB5632_FILE_GetLength Lib "USB5632.dll" (ByVal hFile As IntPtr) As UInt64
     ''' <summary>
     ''' The offset is signed, so it can hold a negative value relative to the base chosen by
     ''' nBaseMode.
     ''' </summary>
     Declare Function USB5632_FILE_SetOffset Lib "USB5632.dll" (ByVal hFile As IntPtr, ByVal nOffsetBytes As Int64, ByVal nBaseMode As Integer) As Boolean
-    Declare Function USB5632_FILE_GetDiskFreeBytes Lib "USB5632.dll" (<MarshalAs(UnmanagedType.AnsiBStr)> ByRef strDiskName As String) As UInt64
+    Declare Function USB5632_FILE_GetDiskFreeBytes Lib "USB5632.dll" (ByVal strDiskName As String) As UInt64
     Declare Function USB5632_FILE_Release Lib "USB5632.dll" (ByVal hFile As IntPtr) As Boolean
 
     Declare Function USB5632_AUX_kbhit Lib "USB5632.dll" () As Boolean
