@@ -221,6 +221,7 @@ Module Module1
 
             Console.WriteLine("AO_WriteBinary Error")
             _getch()
+            USB5632E.USB5632E_AO_ReleaseTask(hDevice)
             USB5632E.USB5632E_DEV_Release(hDevice)
             Exit Sub
         End If
