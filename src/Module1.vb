@@ -30,7 +30,7 @@ Module Module1
     Dim nDIODirArray2(7) As UInteger
     Dim nDIOValArray2(7) As UInteger
     Dim nIndex As Integer
-    Dim strip As String
+    Dim strIP As String
 
     'Function for Writing Bin Wave
     Function AO_CreateWave(ByVal nBinArray() As UInt16, ByVal AOParam As USB5632E_AO_PARAM) As UInteger
@@ -106,8 +106,8 @@ Module Module1
     Sub Main()
 
         Console.WriteLine("Please input the ip of the device")
-        strip = Console.ReadLine
-        hDevice = USB5632E.USB5632E_DEV_CreateA(strip, 200, 200)
+        strIP = Console.ReadLine
+        hDevice = USB5632E.USB5632E_DEV_CreateA(strIP, 200, 200)
         ' A handle of -1 means the device could not be opened, so there is nothing to release.
         If hDevice = New IntPtr(-1) Then
             Console.WriteLine("DEV_Create Error")
