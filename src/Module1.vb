@@ -35,8 +35,7 @@ Module Module1
     'Function for Writing Bin Wave
     Function AO_CreateWave(ByVal nBinArray() As UInt16, ByVal AOParam As USB5632E_AO_PARAM) As UInteger
 
-        Dim nSinFreq As UInteger = 500
-        Dim nPeriod As UInteger = 512
+        Dim nPeriod As UInteger = 500
         Dim nIndex As UInteger = 0
         For i As UInteger = 0 To AOParam.nSampsPerChan - 1
             If AOParam.CHParam(0).bChannelEn = 1 Then
@@ -45,22 +44,22 @@ Module Module1
                 ' order is 0 to 3. It maps sin into 32767 ± 32000, which is 767..64767 and fits
                 ' UInt16. For example, i = 125 gives sin(π/2) = 1, so the value is 64767. One
                 ' period is 500 samples, so at 100000 S/s the output is 200 Hz.
-                nBinArray(nIndex) = Math.Round(Math.Sin(PI2 * (i Mod nSinFreq) / nSinFreq) * 32000 + 32767)
+                nBinArray(nIndex) = Math.Round(Math.Sin(PI2 * (i Mod nPeriod) / nPeriod) * 32000 + 32767)
                 nIndex = nIndex + 1
             End If
             If AOParam.CHParam(1).bChannelEn = 1 Then
 
-                nBinArray(nIndex) = Math.Round(Math.Sin(PI2 * (i Mod nSinFreq) / nSinFreq) * 32000 + 32767)
+                nBinArray(nIndex) = Math.Round(Math.Sin(PI2 * (i Mod nPeriod) / nPeriod) * 32000 + 32767)
                 nIndex = nIndex + 1
             End If
             If AOParam.CHParam(2).bChannelEn = 1 Then
 
-                nBinArray(nIndex) = Math.Round(Math.Sin(PI2 * (i Mod nSinFreq) / nSinFreq) * 32000 + 32767)
+                nBinArray(nIndex) = Math.Round(Math.Sin(PI2 * (i Mod nPeriod) / nPeriod) * 32000 + 32767)
                 nIndex = nIndex + 1
             End If
             If AOParam.CHParam(3).bChannelEn = 1 Then
 
-                nBinArray(nIndex) = Math.Round(Math.Sin(PI2 * (i Mod nSinFreq) / nSinFreq) * 32000 + 32767)
+                nBinArray(nIndex) = Math.Round(Math.Sin(PI2 * (i Mod nPeriod) / nPeriod) * 32000 + 32767)
                 nIndex = nIndex + 1
             End If
         Next
@@ -72,30 +71,29 @@ Module Module1
     'Function for Writing Analog Wave
     Function AO_CreateWave(ByVal nAnlgArray() As Double, ByVal AOParam As USB5632E_AO_PARAM) As UInteger
 
-        Dim nSinFreq As UInteger = 500
-        Dim nPeriod As UInteger = 512
+        Dim nPeriod As UInteger = 500
         Dim nIndex As UInteger = 0
         For i As UInteger = 0 To AOParam.nSampsPerChan - 1
             If AOParam.CHParam(0).bChannelEn = 1 Then
 
                 ' Scales to ±10, matching the USB5632E_AO_10_V range set in Main. It uses the same
                 ' 500-sample period and interleaving as the binary version.
-                nAnlgArray(nIndex) = Math.Sin(PI2 * (i Mod nSinFreq) / nSinFreq) * 10
+                nAnlgArray(nIndex) = Math.Sin(PI2 * (i Mod nPeriod) / nPeriod) * 10
                 nIndex = nIndex + 1
             End If
             If AOParam.CHParam(1).bChannelEn = 1 Then
 
-                nAnlgArray(nIndex) = Math.Sin(PI2 * (i Mod nSinFreq) / nSinFreq) * 10
+                nAnlgArray(nIndex) = Math.Sin(PI2 * (i Mod nPeriod) / nPeriod) * 10
                 nIndex = nIndex + 1
             End If
             If AOParam.CHParam(2).bChannelEn = 1 Then
 
-                nAnlgArray(nIndex) = Math.Sin(PI2 * (i Mod nSinFreq) / nSinFreq) * 10
+                nAnlgArray(nIndex) = Math.Sin(PI2 * (i Mod nPeriod) / nPeriod) * 10
                 nIndex = nIndex + 1
             End If
             If AOParam.CHParam(3).bChannelEn = 1 Then
 
-                nAnlgArray(nIndex) = Math.Sin(PI2 * (i Mod nSinFreq) / nSinFreq) * 10
+                nAnlgArray(nIndex) = Math.Sin(PI2 * (i Mod nPeriod) / nPeriod) * 10
                 nIndex = nIndex + 1
             End If
         Next
