@@ -8,10 +8,10 @@ Module Module1
     Public Const PI2 As Double = 6.28318531
     Dim AOParam As USB5632E_AO_PARAM
     Dim AOStatus As USB5632E_AO_STATUS
-    Dim chArray(3) As USB5632E_AO_CH_PARAM
+    Dim chArray(USB5632E_AO_MAX_CHANNELS - 1) As USB5632E_AO_CH_PARAM
     Dim nBinArray(32767) As UInt16
     Dim fAnlgArray(32767) As Double
-    Dim portArray(2) As USB5632E_PORT_CH_PARAM
+    Dim portArray(USB5632E_DIO_MAX_PORTS - 1) As USB5632E_PORT_CH_PARAM
     Dim nTotalSamps As UInteger = 0
     Dim nWriteSampsPerChan As UInteger = 0
     Dim nSampsPerChanWritten As UInteger = 0
@@ -20,15 +20,15 @@ Module Module1
     Dim fTimeout As Double = 10.0
     Dim hDevice As IntPtr = New IntPtr(-1)
     Dim PortParam As USB5632E_PORT_PARAM
-    Dim nFunctionArray0(7) As UInteger
-    Dim nDIODirArray0(7) As UInteger
-    Dim nDIOValArray0(7) As UInteger
-    Dim nFunctionArray1(7) As UInteger
-    Dim nDIODirArray1(7) As UInteger
-    Dim nDIOValArray1(7) As UInteger
-    Dim nFunctionArray2(7) As UInteger
-    Dim nDIODirArray2(7) As UInteger
-    Dim nDIOValArray2(7) As UInteger
+    Dim nFunctionArray0(USB5632E_DIO_PORT0_MAX_LINES - 1) As UInteger
+    Dim nDIODirArray0(USB5632E_DIO_PORT0_MAX_LINES - 1) As UInteger
+    Dim nDIOValArray0(USB5632E_DIO_PORT0_MAX_LINES - 1) As UInteger
+    Dim nFunctionArray1(USB5632E_DIO_PORT1_MAX_LINES - 1) As UInteger
+    Dim nDIODirArray1(USB5632E_DIO_PORT1_MAX_LINES - 1) As UInteger
+    Dim nDIOValArray1(USB5632E_DIO_PORT1_MAX_LINES - 1) As UInteger
+    Dim nFunctionArray2(USB5632E_DIO_PORT2_MAX_LINES - 1) As UInteger
+    Dim nDIODirArray2(USB5632E_DIO_PORT2_MAX_LINES - 1) As UInteger
+    Dim nDIOValArray2(USB5632E_DIO_PORT2_MAX_LINES - 1) As UInteger
     Dim nIndex As Integer
     Dim strIP As String
 
@@ -129,16 +129,16 @@ Module Module1
         nIndex = 0
 
         'Configure Port5632
-        For nIndex = 0 To 7
+        For nIndex = 0 To USB5632E_DIO_PORT0_MAX_LINES - 1
             PortParam.CHParam(0).nFunction(nIndex) = USB5632E_PORT_FUNCTION.USB5632E_FUNCTION_NA
             PortParam.CHParam(0).nDIODir(nIndex) = USB5632E_DIO_DIR.USB5632E_DIO_INPUT
             PortParam.CHParam(0).nDIOVal(nIndex) = USB5632E_DIO_VAL.USB5632E_DIO_VAL_LOW
         Next nIndex
-        For nIndex = 0 To 7
+        For nIndex = 0 To USB5632E_DIO_PORT1_MAX_LINES - 1
             PortParam.CHParam(1).nFunction(nIndex) = USB5632E_PORT_FUNCTION.USB5632E_FUNCTION_DIO
         Next nIndex
         ' Pins on port 2 alternate: even pins are AI sense and odd pins are AO sense.
-        For nIndex = 0 To 7
+        For nIndex = 0 To USB5632E_DIO_PORT2_MAX_LINES - 1
             If nIndex Mod 2 = 0 Then
 
                 PortParam.CHParam(2).nFunction(nIndex) = USB5632E_PORT_FUNCTION.USB5632E_FUNCTION_AISENSE
@@ -158,7 +158,7 @@ Module Module1
         'Configure Analog Output
         AOParam.CHParam = chArray
 
-        For nIndex = 0 To 3
+        For nIndex = 0 To USB5632E_AO_MAX_CHANNELS - 1
             AOParam.CHParam(nIndex).bChannelEn = 1
             AOParam.CHParam(nIndex).nSampleRange = USB5632E_ANALOG_RANGE.USB5632E_AO_10_V
 
@@ -206,9 +206,9 @@ Module Module1
         End If
 
         nWriteSampsPerChan = AOParam.nSampsPerChan
-        ' The 4 matches the four channels enabled above, so 10000 * 4 = 40000 interleaved values.
+        ' All four channels are enabled above, so 10000 * 4 = 40000 interleaved values.
         ' That exceeds the initial 32768-element array, hence the ReDim below.
-        nTotalSamps = AOParam.nSampsPerChan * 4
+        nTotalSamps = AOParam.nSampsPerChan * USB5632E_AO_MAX_CHANNELS
 
         'Create waveform
         ReDim nBinArray(nTotalSamps - 1)
