@@ -170,7 +170,7 @@ Module Module1
 
         'Other Analog output parameters
         AOParam.fSampleRate = 100000
-        AOParam.nSampleMode = USB5632E_SAMPLE_TYPE.USB5632E_AO_CONTINUE_FINITW
+        AOParam.nSampleMode = USB5632E_SAMPLE_TYPE.USB5632E_AO_CONTINUOUS
         ' With regeneration off, the loop below must keep feeding data. The underflow counts it
         ' prints show when writes fall behind.
         AOParam.bRegenModeEn = 0
